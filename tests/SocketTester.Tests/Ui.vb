@@ -1,0 +1,60 @@
+Imports System.Reflection
+Imports System.Threading
+
+''' <summary>
+''' Drives the program's forms from a test: opens them as the program does, pumps the message queue
+''' while socket events arrive, and answers the modal dialogs that a job opens.
+''' </summary>
+Module Ui
+    Function OpenMain() As frmMain
+        Dim f As New frmMain()
+        f.Show()
+        Application.DoEvents()
+        Return f
+    End Function
+
+    Function WaitFor(cond As Func(Of Boolean), Optional ms As Integer = 5000) As Boolean
+        Dim sw = Stopwatch.StartNew()
+        Do Until cond()
+            If sw.ElapsedMilliseconds > ms Then Return False
+            Application.DoEvents()
+            Thread.Sleep(5)
+        Loop
+        Return True
+    End Function
+
+    Sub Pump(ms As Integer)
+        WaitFor(Function() False, ms)
+    End Sub
+
+    ''' <summary>
+    ''' Runs act and pumps until a modal dialog has opened (or ms pass). Each dialog is handed to
+    ''' answer, or else closed, and its message (a message box's text, any other form's title) is
+    ''' returned.
+    ''' </summary>
+    Function Dialogs(act As Action, Optional answer As Action(Of Form) = Nothing, Optional ms As Integer = 3000) As List(Of String)
+        Dim seen As New List(Of String)
+        Dim tmr As New System.Windows.Forms.Timer With {.Interval = 50}
+        AddHandler tmr.Tick, Sub()
+                                 For Each d As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                     If Not d.Modal OrElse d.Tag Is "answered" Then Continue For
+                                     d.Tag = "answered"
+                                     If d.GetType.DeclaringType Is GetType(MessageBox) Then
+                                         seen.Add(CStr(d.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(d)))
+                                         d.Close()
+                                     Else
+                                         seen.Add(d.Text)
+                                         If answer Is Nothing Then d.Close() Else answer(d)
+                                     End If
+                                 Next
+                             End Sub
+        tmr.Start()
+        Try
+            act()
+            WaitFor(Function() seen.Count > 0, ms)
+        Finally
+            tmr.Dispose()
+        End Try
+        Return seen
+    End Function
+End Module
