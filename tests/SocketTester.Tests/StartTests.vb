@@ -7,7 +7,7 @@ Public Class StartTests
         SocketTester.My.MySettings.Default.iProtocalIndex = 2
         SocketTester.My.MySettings.Default.bHexDisplay = True
         Using f = OpenMain()
-            Assert.Equal("SocketTester (v" & Application.ProductVersion & ")", f.Text)
+            Assert.Equal("SocketTester (v" & GetType(frmMain).Assembly.GetName.Version.ToString(3) & ")", f.Text)
             Assert.Equal("TCP server", f.cboProt.Text)
             Assert.Equal("Listen", f.btnConn.Text)
             Assert.Equal("127.0.0.1", f.cboLIP.Text)
