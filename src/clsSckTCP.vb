@@ -100,25 +100,26 @@ Public Class clsSckTCP
 
     Sub Disconnect()
         Try
-            sck.BeginDisconnect(False, AddressOf DisconnectCallback, sck)
+            CloseConnection(sck)
         Catch se As SocketException
             RaiseEvent SocketError(se)
         End Try
     End Sub
 
-    Private Sub DisconnectCallback(ByVal ar As IAsyncResult)
-        If ar.IsCompleted Then
-            Try
-                Dim wrkSck As Socket = ar.AsyncState
-                wrkSck.EndDisconnect(ar)
-                _isConnected = False
-                Dim remEP As IPEndPoint = wrkSck.RemoteEndPoint
-                RaiseEvent Disconnected(remEP)
-            Catch se As SocketException
-                _isConnected = False
-                RaiseEvent SocketError(se)
-            End Try
-        End If
+    ''' <summary>
+    ''' Ends one connection and reports its remote end. Socket.Disconnect is not used: under Mono it
+    ''' leaves the connection open and forgets the remote end.
+    ''' </summary>
+    Private Sub CloseConnection(ByVal wrkSck As Socket)
+        Try
+            Dim remEP As IPEndPoint = wrkSck.RemoteEndPoint
+            wrkSck.Close()
+            _isConnected = False
+            RaiseEvent Disconnected(remEP)
+        Catch se As SocketException
+            _isConnected = False
+            RaiseEvent SocketError(se)
+        End Try
     End Sub
 
     Sub ServerDisconnect(ByVal idx As Integer)
@@ -127,11 +128,11 @@ Public Class clsSckTCP
             ' and the listener.
             If idx < 32 Then        ' 접속되어 있는 세션만 Disconnect
                 _clientCount -= 1
-                wkScks(idx).BeginDisconnect(False, AddressOf DisconnectCallback, wkScks(idx))
+                CloseConnection(wkScks(idx))
             ElseIf idx = 32 Then    ' 서버 종료시 ALL Disconnect
                 For i As Integer = 0 To 31
                     If wkScks(i) IsNot Nothing AndAlso wkScks(i).Connected Then
-                        wkScks(i).BeginDisconnect(False, AddressOf DisconnectCallback, wkScks(i))
+                        CloseConnection(wkScks(i))
                     End If
                 Next
                 lsSck.Close()   ' 리슨소켓 닫기
@@ -210,6 +211,8 @@ Public Class clsSckTCP
                     Case Else
                         RaiseEvent SocketError(se)
                 End Select
+            Catch ex As ObjectDisposedException
+                ' CloseConnection closed this socket; its pending receive ends here.
             End Try
         End If
     End Sub

@@ -818,7 +818,7 @@ Public Class frmMain
     End Sub
 
     Private Sub cboLIP_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles cboLIP.SelectedIndexChanged
-        If cboProt.SelectedIndex = 1 AndAlso myRemPorts.Count > 0 Then
+        If cboProt.SelectedIndex = 1 AndAlso myRemPorts.Count > 0 AndAlso cboLIP.SelectedIndex >= 0 Then
             txtLPort.Text = myRemPorts(cboLIP.SelectedIndex)
         End If
     End Sub
@@ -991,6 +991,8 @@ Public Class frmMain
     Private Sub mySendData(mode As Integer, dat() As Byte, Optional remEP As IPEndPoint = Nothing)
         Select Case mode
             Case 0
+                ' A loop tick passes no endpoint; it sends to the remote host and port in the form.
+                If remEP Is Nothing Then remEP = New IPEndPoint(Dns.GetHostAddresses(cboRIp.Text.Trim).First(Function(a) a.AddressFamily = AddressFamily.InterNetwork), CInt(txtRPort.Text))
                 uSck.SendTo(dat, remEP)
             Case 1
                 If cSck.isConnected Then

@@ -1,0 +1,221 @@
+Imports System.Net
+Imports System.Net.Sockets
+Imports System.Text
+
+''' <summary>
+''' The three modes of the main window against a peer socket of the test's own on 127.0.0.1.
+''' </summary>
+Public Class NetworkTests
+    Implements IDisposable
+
+    Private ReadOnly f As frmMain
+
+    Public Sub New()
+        SocketTester.My.MySettings.Default.Reset()
+        f = OpenMain()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        f.Dispose()
+        SocketTester.My.MySettings.Default.Reset()
+    End Sub
+
+    Private Shared Function Read(c As TcpClient, Optional n As Integer = 100) As String
+        Dim buf(n - 1) As Byte
+        c.ReceiveTimeout = 3000
+        Return Encoding.ASCII.GetString(buf, 0, c.GetStream.Read(buf, 0, n))
+    End Function
+
+    Private Shared Sub Write(c As TcpClient, s As String)
+        c.GetStream.Write(Encoding.ASCII.GetBytes(s), 0, s.Length)
+    End Sub
+
+    Private Sub Send(s As String)
+        f.rtbSend.Text = s
+        f.btnTxData.PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub UdpOpensSendsReceivesAndCloses()
+        Using peer As New UdpClient(New IPEndPoint(IPAddress.Loopback, 0))
+            peer.Client.ReceiveTimeout = 3000
+            f.cboProt.SelectedIndex = 0
+            f.txtLPort.Text = "5101"
+            f.btnConn.PerformClick()
+            Assert.Equal("Close", f.btnConn.Text)
+            f.txtRPort.Text = CType(peer.Client.LocalEndPoint, IPEndPoint).Port.ToString
+            Send("hello")
+            Dim from As IPEndPoint = Nothing
+            Assert.Equal("hello", Encoding.ASCII.GetString(peer.Receive(from)))
+            Assert.Equal(5101, from.Port)
+            Assert.True(WaitFor(Function() f.tsslblTx.Text = "Tx: 5 Bytes"))
+            peer.Send(Encoding.ASCII.GetBytes("pong"), 4, from)
+            Assert.True(WaitFor(Function() f.rtbLog.Text = "pong" AndAlso f.tsslblRx.Text = "Rx: 4 Bytes"))
+            f.btnConn.PerformClick()
+            Assert.True(WaitFor(Function() f.btnConn.Text = "Open"))
+            Assert.False(f.btnTxData.Enabled)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub UdpSendWithoutRemoteHostAsksForIt()
+        f.cboProt.SelectedIndex = 0
+        f.txtLPort.Text = "5102"
+        f.btnConn.PerformClick()
+        f.cboRIp.Text = ""
+        Assert.Equal({"Please input remote host name or IP address."}, Dialogs(Sub() Send("x")))
+        Assert.Equal("Tx: 0 Byte", f.tsslblTx.Text)
+        f.btnConn.PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub TcpClientConnectsSendsReceivesAndDisconnects()
+        Dim listener As New TcpListener(IPAddress.Loopback, 0)
+        listener.Start()
+        Try
+            f.cboProt.SelectedIndex = 1
+            f.cboLIP.Text = "127.0.0.1"
+            f.txtLPort.Text = CType(listener.LocalEndpoint, IPEndPoint).Port.ToString
+            f.btnConn.PerformClick()
+            Using peer = listener.AcceptTcpClient()
+                Assert.True(WaitFor(Function() f.btnConn.Text = "Disconnect" AndAlso f.tssLblState.Text = "Connected"))
+                Send("hi")
+                Assert.Equal("hi", Read(peer))
+                Write(peer, "yo")
+                Assert.True(WaitFor(Function() f.rtbLog.Text = "yo"))
+                Assert.Empty(Dialogs(Sub() f.btnConn.PerformClick(), ms:=1000))
+                Assert.Equal("Connect", f.btnConn.Text)
+                Assert.Equal("", Read(peer))
+            End Using
+            ' The peer closing its side returns the form to Connect as well.
+            f.btnConn.PerformClick()
+            Using peer = listener.AcceptTcpClient()
+                Assert.True(WaitFor(Function() f.btnConn.Text = "Disconnect"))
+                peer.Close()
+                Assert.Empty(Dialogs(Sub() WaitFor(Function() f.btnConn.Text = "Connect"), ms:=1000))
+                Assert.Equal("Connect", f.btnConn.Text)
+            End Using
+        Finally
+            listener.Stop()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub TcpClientRemembersTheLastFiveServersAcrossStarts()
+        Dim listener As New TcpListener(IPAddress.Any, 0)
+        listener.Start()
+        Dim port As String = CType(listener.LocalEndpoint, IPEndPoint).Port.ToString
+        f.cboProt.SelectedIndex = 1
+        Try
+            For Each host In {"127.0.0.1", "127.0.0.2", "127.0.0.3", "127.0.0.4", "127.0.0.5", "127.0.0.6", "127.0.0.2"}
+                f.cboLIP.Text = host
+                f.txtLPort.Text = port
+                f.btnConn.PerformClick()
+                Using peer = listener.AcceptTcpClient()
+                    Assert.True(WaitFor(Function() f.btnConn.Text = "Disconnect"))
+                End Using
+                Assert.True(WaitFor(Function() f.btnConn.Text = "Connect"))
+            Next
+        Finally
+            listener.Stop()
+        End Try
+        Dim expected = {"127.0.0.2", "127.0.0.6", "127.0.0.5", "127.0.0.4", "127.0.0.3"}
+        Assert.Equal(expected, f.cboLIP.Items.Cast(Of String))
+        f.Close()
+        Using restarted = OpenMain()
+            Assert.Equal(expected, restarted.cboLIP.Items.Cast(Of String))
+            Assert.Equal(port, restarted.txtLPort.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TcpClientConnectionRefusedShowsErrorAndStaysReady()
+        f.cboProt.SelectedIndex = 1
+        f.cboLIP.Text = "127.0.0.1"
+        f.txtLPort.Text = "5103"
+        Assert.Equal({"Connection refused"}, Dialogs(Sub() f.btnConn.PerformClick()))
+        Assert.Equal("Connect", f.btnConn.Text)
+        Assert.True(f.cboLIP.Enabled AndAlso f.tsbConnect.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub TcpServerListsClientsSendsRemovesAndCloses()
+        f.cboProt.SelectedIndex = 2
+        f.txtLPort.Text = "5104"
+        f.btnConn.PerformClick()
+        Assert.Equal("Close", f.btnConn.Text)
+        Using c1 As New TcpClient("127.0.0.1", 5104), c2 As New TcpClient("127.0.0.1", 5104)
+            Assert.True(WaitFor(Function() f.cboRIp.Items.Count = 3))
+            Assert.Equal("Send to all (2)", f.cboRIp.Items(0))
+            Dim item1 = f.cboRIp.Items.Cast(Of String).Single(Function(s) s.EndsWith(":127.0.0.1:" & CType(c1.Client.LocalEndPoint, IPEndPoint).Port))
+            f.cboRIp.SelectedItem = item1
+            Send("one")
+            Assert.Equal("one", Read(c1))
+            f.cboRIp.SelectedIndex = 0
+            Send("all")
+            Assert.Equal("all", Read(c1))
+            Assert.Equal("all", Read(c2))
+            Write(c2, "from2")
+            Assert.True(WaitFor(Function() f.rtbLog.Text = "from2"))
+            f.cboRIp.SelectedItem = item1
+            f.btnRemoveConn.PerformClick()
+            Assert.Equal("", Read(c1))
+            Assert.True(WaitFor(Function() f.cboRIp.Items.Count = 2 AndAlso Not f.cboRIp.Items.Contains(item1)))
+            ' A client that leaves is taken off the list.
+            c2.Close()
+            Assert.True(WaitFor(Function() f.cboRIp.Items.Count = 1))
+            Assert.Equal("Send to all (0)", f.cboRIp.Items(0))
+        End Using
+        Using c3 As New TcpClient("127.0.0.1", 5104)
+            Assert.True(WaitFor(Function() f.cboRIp.Items.Count = 2))
+            f.tsmServerClose.PerformClick()
+            Assert.Equal("", Read(c3))
+            Assert.True(WaitFor(Function() f.btnConn.Text = "Listen"))
+            Assert.Equal({"Send to all (0)"}, f.cboRIp.Items.Cast(Of String))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TcpServerOnTakenPortShowsError()
+        Dim other As New TcpListener(IPAddress.Parse("127.0.0.1"), 5105)
+        other.Start()
+        Try
+            f.cboProt.SelectedIndex = 2
+            f.txtLPort.Text = "5105"
+            Dim shown = Dialogs(Sub() f.btnConn.PerformClick())
+            Assert.Contains("Address already in use", Assert.Single(shown))
+            Assert.Equal("Listen", f.btnConn.Text)
+        Finally
+            other.Stop()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub LoopSendRepeatsUntilStop()
+        Using peer As New UdpClient(New IPEndPoint(IPAddress.Loopback, 0))
+            peer.Client.ReceiveTimeout = 3000
+            f.cboProt.SelectedIndex = 0
+            f.txtLPort.Text = "5106"
+            f.btnConn.PerformClick()
+            f.txtRPort.Text = CType(peer.Client.LocalEndPoint, IPEndPoint).Port.ToString
+            f.chkLoopSend.Checked = True
+            f.numLoopSendInterval.Value = 50
+            Send("tick")
+            Assert.Equal("Stop", f.btnTxData.Text)
+            Assert.True(WaitFor(Function() peer.Available > 0 AndAlso f.tsslblTx.Text = "Tx: 12 Bytes"))
+            f.btnTxData.PerformClick()
+            Assert.Equal("Send", f.btnTxData.Text)
+            Pump(300)
+            Dim count As Integer = 0
+            Dim from As IPEndPoint = Nothing
+            Do While peer.Available > 0
+                Assert.Equal("tick", Encoding.ASCII.GetString(peer.Receive(from)))
+                count += 1
+            Loop
+            Pump(300)
+            Assert.True(count >= 3)
+            Assert.Equal(0, peer.Available)
+            f.btnConn.PerformClick()
+        End Using
+    End Sub
+End Class
