@@ -281,8 +281,10 @@ Public Class frmMain
                 AddHandler item.Click, AddressOf AdapterMenuClick
                 If AdapterName.Length > 0 Then
                     If iface.Description = AdapterName Then
+                        item.Checked = True
                         For Each iAddr As UnicastIPAddressInformation In iface.GetIPProperties.UnicastAddresses
                             If iAddr.Address.AddressFamily = Sockets.AddressFamily.InterNetwork Then
+                                cboLIP.Items.Add(iAddr.Address.ToString)
                             Else
                             End If
                         Next
@@ -302,6 +304,13 @@ Public Class frmMain
 
     Private Sub AdapterMenuClick(sender As Object, e As EventArgs)
         Dim m As ToolStripMenuItem = CType(sender, ToolStripMenuItem)
+        ' cboLIP holds local addresses in UDP and TCP server modes; there it takes the picked
+        ' adapter's IPv4 addresses.
+        If cboProt.SelectedIndex <> 1 Then
+            cboLIP.Items.Clear()
+            ListIpAddressByAdapterName(m.Text)
+            If cboLIP.Items.Count > 0 Then cboLIP.SelectedIndex = 0
+        End If
     End Sub
 
     ''' <summary>
@@ -1279,7 +1288,9 @@ Public Class frmMain
     Private Sub pdMsg_PrintPage(sender As Object, e As PrintPageEventArgs) Handles pdMsg.PrintPage
         Dim cValue As Integer = 0
         Dim cLines As Integer = 0
-        Dim mys As String = rtbLog.Text
+        ' Kept from page to page; Nothing starts a print from the whole log.
+        Static mys As String
+        If mys Is Nothing Then mys = rtbLog.Text
         ' Calculate the number of characters that will fit inside the 
         ' bounds of the printed page, this is used to determine
         ' if the printing is complete.
@@ -1299,7 +1310,7 @@ Public Class frmMain
         e.HasMorePages = (mys.Length > 0)
 
         If e.HasMorePages = False Then
-            mys = rtbLog.Text
+            mys = Nothing
         End If
 
     End Sub

@@ -43,6 +43,7 @@ Public Class NetworkTests
             f.txtLPort.Text = "5101"
             f.btnConn.PerformClick()
             Assert.Equal("Close", f.btnConn.Text)
+            f.cboRIp.Text = "127.0.0.1"
             f.txtRPort.Text = CType(peer.Client.LocalEndPoint, IPEndPoint).Port.ToString
             Send("hello")
             Dim from As IPEndPoint = Nothing
@@ -144,10 +145,10 @@ Public Class NetworkTests
         f.txtLPort.Text = "5104"
         f.btnConn.PerformClick()
         Assert.Equal("Close", f.btnConn.Text)
-        Using c1 As New TcpClient("127.0.0.1", 5104), c2 As New TcpClient("127.0.0.1", 5104)
+        Using c1 As New TcpClient(f.cboLIP.Text, 5104), c2 As New TcpClient(f.cboLIP.Text, 5104)
             Assert.True(WaitFor(Function() f.cboRIp.Items.Count = 3))
             Assert.Equal("Send to all (2)", f.cboRIp.Items(0))
-            Dim item1 = f.cboRIp.Items.Cast(Of String).Single(Function(s) s.EndsWith(":127.0.0.1:" & CType(c1.Client.LocalEndPoint, IPEndPoint).Port))
+            Dim item1 = f.cboRIp.Items.Cast(Of String).Single(Function(s) s.EndsWith(":" & c1.Client.LocalEndPoint.ToString))
             f.cboRIp.SelectedItem = item1
             Send("one")
             Assert.Equal("one", Read(c1))
@@ -166,7 +167,7 @@ Public Class NetworkTests
             Assert.True(WaitFor(Function() f.cboRIp.Items.Count = 1))
             Assert.Equal("Send to all (0)", f.cboRIp.Items(0))
         End Using
-        Using c3 As New TcpClient("127.0.0.1", 5104)
+        Using c3 As New TcpClient(f.cboLIP.Text, 5104)
             Assert.True(WaitFor(Function() f.cboRIp.Items.Count = 2))
             f.tsmServerClose.PerformClick()
             Assert.Equal("", Read(c3))
@@ -177,10 +178,10 @@ Public Class NetworkTests
 
     <Fact>
     Public Sub TcpServerOnTakenPortShowsError()
-        Dim other As New TcpListener(IPAddress.Parse("127.0.0.1"), 5105)
+        f.cboProt.SelectedIndex = 2
+        Dim other As New TcpListener(IPAddress.Parse(f.cboLIP.Text), 5105)
         other.Start()
         Try
-            f.cboProt.SelectedIndex = 2
             f.txtLPort.Text = "5105"
             Dim shown = Dialogs(Sub() f.btnConn.PerformClick())
             Assert.Contains("Address already in use", Assert.Single(shown))
@@ -197,6 +198,7 @@ Public Class NetworkTests
             f.cboProt.SelectedIndex = 0
             f.txtLPort.Text = "5106"
             f.btnConn.PerformClick()
+            f.cboRIp.Text = "127.0.0.1"
             f.txtRPort.Text = CType(peer.Client.LocalEndPoint, IPEndPoint).Port.ToString
             f.chkLoopSend.Checked = True
             f.numLoopSendInterval.Value = 50

@@ -10,7 +10,6 @@ Public Class StartTests
             Assert.Equal("SocketTester (v" & GetType(frmMain).Assembly.GetName.Version.ToString(3) & ")", f.Text)
             Assert.Equal("TCP server", f.cboProt.Text)
             Assert.Equal("Listen", f.btnConn.Text)
-            Assert.Equal("127.0.0.1", f.cboLIP.Text)
             Assert.True(f.chkHexDisplay.Checked AndAlso f.tsmHexDisplay.Checked)
             Assert.False(f.chkNotLogData.Checked)
         End Using

@@ -34,11 +34,12 @@ Module Ui
     ''' </summary>
     Function Dialogs(act As Action, Optional answer As Action(Of Form) = Nothing, Optional ms As Integer = 3000) As List(Of String)
         Dim seen As New List(Of String)
+        Dim answered As New List(Of Form)
         Dim tmr As New System.Windows.Forms.Timer With {.Interval = 50}
         AddHandler tmr.Tick, Sub()
                                  For Each d As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                     If Not d.Modal OrElse d.Tag Is "answered" Then Continue For
-                                     d.Tag = "answered"
+                                     If Not d.Modal OrElse answered.Contains(d) Then Continue For
+                                     answered.Add(d)
                                      If d.GetType.DeclaringType Is GetType(MessageBox) Then
                                          seen.Add(CStr(d.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(d)))
                                          d.Close()
@@ -57,4 +58,24 @@ Module Ui
         End Try
         Return seen
     End Function
+    ''' <summary>
+    ''' Answers a file dialog of the forms with path, as a user types it and presses Open or Save.
+    ''' </summary>
+    Function ChooseFile(dlg As FileDialog, path As String) As Action(Of Form)
+        Return Sub(d)
+                   Dim field = Function(name As String) GetType(FileDialog).GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dlg)
+                   CType(field("fileNameComboBox"), ComboBox).Text = path
+                   Dim accept = CType(field("openSaveButton"), Button)
+                   WaitFor(Function() accept.CanSelect, 1000)
+                   accept.PerformClick()
+               End Sub
+    End Function
+
+    Sub ClickLink(lnk As LinkLabel)
+        GetType(LinkLabel).GetMethod("OnLinkClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(lnk, {New LinkLabelLinkClickedEventArgs(lnk.Links(0))})
+    End Sub
+
+    Sub DoubleClick(item As ToolStripItem)
+        GetType(ToolStripItem).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(item, {EventArgs.Empty})
+    End Sub
 End Module
