@@ -13,13 +13,16 @@ Public Class OptionsTests
 
     Private ReadOnly f As frmMain
     Private ReadOnly peer As New UdpClient(New IPEndPoint(IPAddress.Loopback, 0))
-    Private ReadOnly dir As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+    ' Files for the file dialogs go in the temp folder itself, where the dialogs open: they hang
+    ' when they open in a folder that has gone.
+    Private ReadOnly saved As String = Path.GetTempFileName(), savedToo As String = Path.GetTempFileName()
 
     Public Sub New()
         SocketTester.My.MySettings.Default.Reset()
-        Directory.CreateDirectory(dir)
         peer.Client.ReceiveTimeout = 3000
         f = OpenMain()
+        f.sfdRxData.InitialDirectory = Path.GetTempPath()
+        f.ofd.InitialDirectory = Path.GetTempPath()
         f.txtLPort.Text = "5201"
         f.btnConn.PerformClick()
         f.cboRIp.Text = "127.0.0.1"
@@ -30,7 +33,8 @@ Public Class OptionsTests
         If f.btnConn.Text = "Close" Then f.btnConn.PerformClick()
         f.Dispose()
         peer.Close()
-        Directory.Delete(dir, True)
+        File.Delete(saved)
+        File.Delete(savedToo)
         SocketTester.My.MySettings.Default.Reset()
     End Sub
 
@@ -111,7 +115,8 @@ Public Class OptionsTests
     <Fact>
     Public Sub LogIsSavedClearedAndDataLoaded()
         f.rtbLog.Text = "logged"
-        Dim saved = Path.Combine(dir, "link.txt"), savedToo = Path.Combine(dir, "toolbar.txt")
+        File.Delete(saved)
+        File.Delete(savedToo)
         Dialogs(Sub() ClickLink(f.lnkSaveLog), ChooseFile(f.sfdRxData, saved))
         Dialogs(Sub() f.tsbSave.PerformClick(), ChooseFile(f.sfdRxData, savedToo))
         Assert.Equal("logged", File.ReadAllText(saved))

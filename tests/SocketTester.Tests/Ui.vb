@@ -75,6 +75,16 @@ Module Ui
         GetType(LinkLabel).GetMethod("OnLinkClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(lnk, {New LinkLabelLinkClickedEventArgs(lnk.Links(0))})
     End Sub
 
+    ''' <summary>
+    ''' Drops the file path on ctrl, as a file dragged from a file manager is dropped.
+    ''' </summary>
+    Sub DropFile(ctrl As Control, path As String)
+        Dim e As New DragEventArgs(New DataObject(DataFormats.FileDrop, New String() {path}), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)
+        For Each handler In {"OnDragEnter", "OnDragDrop"}
+            GetType(Control).GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ctrl, {e})
+        Next
+    End Sub
+
     Sub DoubleClick(item As ToolStripItem)
         GetType(ToolStripItem).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(item, {EventArgs.Empty})
     End Sub
