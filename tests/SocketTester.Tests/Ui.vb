@@ -58,6 +58,7 @@ Module Ui
         End Try
         Return seen
     End Function
+
     ''' <summary>
     ''' Answers a file dialog of the forms with path, as a user types it and presses Open or Save.
     ''' </summary>
@@ -66,6 +67,7 @@ Module Ui
                    Dim field = Function(name As String) GetType(FileDialog).GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dlg)
                    CType(field("fileNameComboBox"), ComboBox).Text = path
                    Dim accept = CType(field("openSaveButton"), Button)
+                   ' PerformClick does nothing until the dialog shows its button.
                    WaitFor(Function() accept.CanSelect, 1000)
                    accept.PerformClick()
                End Sub
