@@ -107,12 +107,12 @@ Public Class clsSckTCP
     End Sub
 
     ''' <summary>
-    ''' Ends one connection and reports its remote end. Socket.Disconnect is not used: under Mono it
-    ''' leaves the connection open and forgets the remote end.
+    ''' Ends one connection and reports its remote end, remEP where it is given. Socket.Disconnect is
+    ''' not used: under Mono it leaves the connection open and forgets the remote end.
     ''' </summary>
-    Private Sub CloseConnection(ByVal wrkSck As Socket)
+    Private Sub CloseConnection(ByVal wrkSck As Socket, Optional ByVal remEP As IPEndPoint = Nothing)
         Try
-            Dim remEP As IPEndPoint = wrkSck.RemoteEndPoint
+            If remEP Is Nothing Then remEP = wrkSck.RemoteEndPoint
             wrkSck.Close()
             _isConnected = False
             RaiseEvent Disconnected(remEP)
@@ -127,8 +127,8 @@ Public Class clsSckTCP
             ' Indexes 0 to 31 close one client and lower the count. Index 32 closes every client
             ' and the listener.
             If idx < 32 Then        ' 접속되어 있는 세션만 Disconnect
-                _clientCount -= 1
-                CloseConnection(wkScks(idx))
+                Threading.Interlocked.Decrement(_clientCount)
+                CloseConnection(wkScks(idx), wkRemEPs(idx))
             ElseIf idx = 32 Then    ' 서버 종료시 ALL Disconnect
                 For i As Integer = 0 To 31
                     If wkScks(i) IsNot Nothing AndAlso wkScks(i).Connected Then
@@ -194,8 +194,7 @@ Public Class clsSckTCP
                     If _isServer Then
                         ServerDisconnect(stObj.idx)
                     Else
-                        Dim remEP As IPEndPoint = wrkSck.RemoteEndPoint
-                        RaiseEvent Disconnected(remEP)
+                        CloseConnection(wrkSck)
                     End If
                 End If
             Catch se As SocketException
@@ -219,7 +218,7 @@ Public Class clsSckTCP
 
     Public Sub Send(ByVal dat As Byte(), ByVal iOffset As Integer, ByVal len As Integer)
         Try
-            sck.BeginSend(dat, 0, len, SocketFlags.None, AddressOf SendCallback, sck)
+            sck.BeginSend(dat, iOffset, len, SocketFlags.None, AddressOf SendCallback, sck)
         Catch se As SocketException
             RaiseEvent SocketError(se)
         End Try
@@ -230,10 +229,15 @@ Public Class clsSckTCP
     ''' and ServerDisconnect expect.
     ''' </summary>
     Dim Shared wkScks(31) As Socket
+    ''' <summary>
+    ''' The remote end of each slot as it was accepted: a connection that the client reset no longer
+    ''' reports it.
+    ''' </summary>
+    Dim Shared wkRemEPs(31) As IPEndPoint
 
     Public Sub ServerSend(ByVal i As Integer, ByVal dat As Byte(), ByVal iOffset As Integer, ByVal len As Integer)
         Try
-            wkScks(i).BeginSend(dat, 0, dat.Length, SocketFlags.None, AddressOf SendCallback, wkScks(i))
+            wkScks(i).BeginSend(dat, iOffset, len, SocketFlags.None, AddressOf SendCallback, wkScks(i))
         Catch se As SocketException
             RaiseEvent SocketError(se)
         End Try
@@ -278,17 +282,18 @@ Public Class clsSckTCP
                 Dim lsSck As Socket = ar.AsyncState()
                 Dim i As New Integer
                 ' A slot is free if it is Nothing or no longer connected. If the loop finds none,
-                ' i ends at 32, and the connection is neither taken nor followed by a new accept.
+                ' i ends at 32, and the connection is ended before the next accept.
                 For i = 0 To 31
                     If wkScks(i) Is Nothing Then Exit For
                     If Not wkScks(i).Connected Then Exit For
                 Next
-                If i = 31 AndAlso wkScks(i).Connected Then i = 32
+                If i = 31 AndAlso wkScks(i) IsNot Nothing AndAlso wkScks(i).Connected Then i = 32
                 If i <= 31 Then
                     wkScks(i) = New Socket(AddressFamily.InterNetwork, SocketType.Stream, ProtocolType.Tcp)
                     wkScks(i) = lsSck.EndAccept(ar)
                     Dim remEP As IPEndPoint = wkScks(i).RemoteEndPoint
-                    _clientCount += 1
+                    wkRemEPs(i) = remEP
+                    Threading.Interlocked.Increment(_clientCount)
                     RaiseEvent ClientAccepted(remEP.Address.ToString, remEP.Port, i)
 
                     Try
@@ -303,9 +308,17 @@ Public Class clsSckTCP
                     End Try
 
                     lsSck.BeginAccept(AddressOf AcceptCallback, lsSck)
+                Else
+                    lsSck.EndAccept(ar).Close()
+                    lsSck.BeginAccept(AddressOf AcceptCallback, lsSck)
                 End If
 
+            Catch se As SocketException
+                ' accept hands on a network error of the client's own, such as a connection that it
+                ' aborted; the listen socket goes on with the next client.
+                CType(ar.AsyncState, Socket).BeginAccept(AddressOf AcceptCallback, ar.AsyncState)
             Catch
+                ' The listen socket that started this accept was closed, or the window is gone.
             End Try
         End If
     End Sub

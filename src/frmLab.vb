@@ -81,21 +81,24 @@ Public Class frmLab
     '"fName" is the full path of the file. 
     '(ex."C:\test.dat")
     Private Function isOpen(ByVal fName As String) As Boolean
-        ' Any exception, not only a sharing conflict, counts as the file being open.
+        ' Only a sharing violation (HRESULT 0x80070020) counts as the file being open; any other
+        ' error, such as a denied access, is raised to the caller.
         Try
             Dim fs As New FileStream(fName, FileMode.Open, _
                     FileAccess.Read, FileShare.None)
             fs.Close()
             Return False
-        Catch ex As Exception
+        Catch ex As IOException When ex.HResult = &H80070020
             Return True
         End Try
     End Function
     '"fName" is the full path of the file. 
     '(ex."C:\test.dat")
     Private Function ReadAll(ByVal fName As String) As Byte()
-        ' This busy-waits with no delay until the file can be opened exclusively.
-        Do While isOpen(fName)
+        ' This busy-waits with no delay until the file can be opened exclusively, for 3 seconds at
+        ' most; a file that another program still holds then fails to read.
+        Dim sw As Stopwatch = Stopwatch.StartNew
+        Do While isOpen(fName) AndAlso sw.ElapsedMilliseconds < 3000
         Loop
         Return IO.File.ReadAllBytes(fName)
     End Function
@@ -227,7 +230,12 @@ Public Class frmLab
         If txtD.Text.Length > 0 Then
             Dim strBytes As Byte()
             ' Input must be valid Base64. The decoded bytes are read as UTF-8 text.
-            strBytes = System.Convert.FromBase64String(txtD.Text)
+            Try
+                strBytes = System.Convert.FromBase64String(txtD.Text)
+            Catch ex As FormatException
+                MsgBox(ex.Message, MsgBoxStyle.Critical, "Error")
+                Exit Sub
+            End Try
             txtO.Text = System.Text.Encoding.UTF8.GetString(strBytes)
         End If
     End Sub
@@ -259,7 +267,12 @@ Public Class frmLab
         s = e.Data.GetData(DataFormats.FileDrop)
         Dim x() As Byte
         '打开文件
-        x = ReadAll(s(0))
+        Try
+            x = ReadAll(s(0))
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Error")
+            Exit Sub
+        End Try
         Dim sLen As Integer = x.Length
         ' &H1400000 is 20,971,520 bytes (20 MiB).
         If sLen < &H1400000 Then   '21M bytes
@@ -349,9 +362,15 @@ Public Class frmLab
             lblBootInfo.Text = nLen.ToString() & "B"
             ' &H100000 is 1,048,576 bytes (1 MiB).
             If nLen <= &H100000 Then
-                bBoot = ReadAll(s(0))
-                lblBootHash.Text = sha_1(s(0))
+                Try
+                    bBoot = ReadAll(s(0))
+                    lblBootHash.Text = sha_1(s(0))
+                Catch ex As Exception
+                    bBoot = Nothing
+                    MsgBox(ex.Message, MsgBoxStyle.Critical, "Error")
+                End Try
             Else
+                bBoot = Nothing
                 MsgBox("The file you selected is too big than 1M bytes!")
             End If
         Else
@@ -387,9 +406,15 @@ Public Class frmLab
             aLen = nLen
             lblAppInfo.Text = nLen.ToString() & "B"
             If nLen <= &H100000 Then
-                bApp = ReadAll(s(0))
-                lblAppHash.Text = sha_1(s(0))
+                Try
+                    bApp = ReadAll(s(0))
+                    lblAppHash.Text = sha_1(s(0))
+                Catch ex As Exception
+                    bApp = Nothing
+                    MsgBox(ex.Message, MsgBoxStyle.Critical, "Error")
+                End Try
             Else
+                bApp = Nothing
                 MsgBox("The file you selected is too big than 1M bytes!")
             End If
         Else
@@ -437,7 +462,7 @@ Public Class frmLab
             Array.ConstrainedCopy(bApp, 0, bTotal, nStart, aLen)
             ' The output goes in the data folder that frmLab_Load creates. The name is stamped
             ' down to the second.
-            sPath = My.Computer.FileSystem.CurrentDirectory & "\data\" & "boot_app_" & Now.ToString("yyMMddhhmmss") & ".bin"
+            sPath = My.Computer.FileSystem.CurrentDirectory & "\data\" & "boot_app_" & Now.ToString("yyMMddHHmmss") & ".bin"
             System.IO.File.WriteAllBytes(sPath, bTotal)
             ' This opens Explorer with the new file selected.
             Process.Start("explorer.exe", "/e, /select,""" & sPath & """")

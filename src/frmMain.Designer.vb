@@ -1018,6 +1018,7 @@ Partial Class frmMain
         Me.numLoopSendInterval.Enabled = False
         Me.numLoopSendInterval.Location = New System.Drawing.Point(60, 113)
         Me.numLoopSendInterval.Maximum = New Decimal(New Integer() {100000, 0, 0, 0})
+        Me.numLoopSendInterval.Minimum = New Decimal(New Integer() {1, 0, 0, 0})
         Me.numLoopSendInterval.Name = "numLoopSendInterval"
         Me.numLoopSendInterval.Size = New System.Drawing.Size(64, 21)
         Me.numLoopSendInterval.TabIndex = 5

@@ -157,9 +157,9 @@ Public Class frmMain
             Me.Invoke(d, New Object() {cbo, s})
         Else
             ' Starts at 1 to leave the header alone. Items read "index:ip:port" while the search
-            ' string is "ip:port", so a substring match is used and only the first hit is removed.
+            ' string is "ip:port", so the first item that ends in ":ip:port" is removed.
             For i As Integer = 1 To cbo.Items.Count - 1
-                If cbo.Items(i).ToString.IndexOf(s) >= 0 Then
+                If cbo.Items(i).ToString.EndsWith(":" & s) Then
                     cbo.Items.RemoveAt(i)
                     Exit For
                 End If
@@ -421,7 +421,7 @@ Public Class frmMain
                         End If
                         If i = 2 Then
                             ' CByte raises an OverflowException for sums above 255, such as
-                            ' "#300".
+                            ' "#300", which btnTxData_Click shows as an error.
                             tmp(vl) = CByte(m_v)
                             m_v = 0
                             vl += 1
@@ -540,7 +540,7 @@ Public Class frmMain
         ' Setting the protocol index raises cboProt_SelectedIndexChanged, which rebuilds the
         ' address fields for that mode.
         cboProt.SelectedIndex = My.Settings.iProtocalIndex
-        ' The saved value must lie in the NumericUpDown range of 0 to 100000 set in the designer,
+        ' The saved value must lie in the NumericUpDown range of 1 to 100000 set in the designer,
         ' or an ArgumentOutOfRangeException is raised.
         numLoopSendInterval.Value = My.Settings.iLoopSendInterval
 
@@ -698,7 +698,7 @@ Public Class frmMain
     End Sub
 
     Private Sub cSck_Sent(sentBytes As Long) Handles cSck.Sent
-        lTxBytes += sentBytes
+        Interlocked.Add(lTxBytes, sentBytes)
         SetLblText(tsslblTx, "Tx: " & FormatNumber(lTxBytes, 0) & " Bytes")
     End Sub
 
@@ -782,7 +782,9 @@ Public Class frmMain
             setCtrlEnable(btnTxData, False)
             If isLoopSend Then
                 setCtrlEnable(gbSendSettings, True)
+                setCtrlEnable(pnRemote, True)
                 SetBtnText(btnTxData, "Send")
+                Me.Invoke(New Action(Sub() btnTxData.ImageIndex = 2))
                 setCtrlEnable(rtbSend, True)
             End If
         End If
@@ -1043,7 +1045,15 @@ Public Class frmMain
                     MessageBox.Show(Me, "You selected encoding code is ASCII, please input ASCII characters only!", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Using
             Else
-                Dim b() As Byte = StrToBytes(rtbSend.Text, chkEnableCmd.Checked, chkCRLF.Checked, cboEncode.SelectedIndex)
+                Dim b() As Byte
+                Try
+                    b = StrToBytes(rtbSend.Text, chkEnableCmd.Checked, chkCRLF.Checked, cboEncode.SelectedIndex)
+                Catch ex As OverflowException
+                    Using New Centered_MessageBox(Me)
+                        MessageBox.Show(Me, "A # command takes three digits, from 000 to 255!", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    End Using
+                    Exit Sub
+                End Try
                 If Not chkLoopSend.Checked Then
                     If cboProt.SelectedIndex = 0 Then
                         If cboRIp.Text.Length > 0 Then

@@ -40,6 +40,9 @@ Public Class LabTests
         lab.txtO.Text = ""
         lab.btnBase64Decode.PerformClick()
         Assert.Equal("héllo", lab.txtO.Text)
+        lab.txtD.Text = "aMOp*"
+        Assert.Single(Dialogs(Sub() lab.btnBase64Decode.PerformClick()))
+        Assert.Equal("héllo", lab.txtO.Text)
     End Sub
 
     <Theory>
@@ -62,6 +65,12 @@ Public Class LabTests
         Assert.Equal("Idea! Lab:::Hex reader", lab.Text)
         DropFile(lab.rtbHex, NewFile("a.dat", Enumerable.Range(0, 17).Select(Function(i) CByte(i)).ToArray()))
         Assert.EndsWith("FileData[17] = {" & vbCrLf & "0x00,0x01,0x02,0x03,0x04,0x05,0x06,0x07,0x08,0x09,0x0a,0x0b,0x0c,0x0d,0x0e,0x0f," & vbCrLf & "0x10};", lab.rtbHex.Text)
+        ' A folder can never be opened as a file, and a held file is given up after a wait.
+        Assert.Equal({"Access to the path '" & dir & "' is denied."}, Dialogs(Sub() DropFile(lab.rtbHex, dir)))
+        Dim held = NewFile("held.dat", 1)
+        Using New FileStream(held, FileMode.Open, FileAccess.ReadWrite, FileShare.None)
+            Assert.Equal({"Sharing violation on path " & held}, Dialogs(Sub() DropFile(lab.rtbHex, held), ms:=5000))
+        End Using
     End Sub
 
     <Fact>

@@ -95,13 +95,14 @@ Public Class NetworkTests
                 Assert.Equal("Connect", f.btnConn.Text)
                 Assert.Equal("", Read(peer))
             End Using
-            ' The peer closing its side returns the form to Connect as well.
+            ' The peer closing its side returns the form to Connect, and the form closes its own.
             f.btnConn.PerformClick()
             Using peer = listener.AcceptTcpClient()
                 Assert.True(WaitFor(Function() f.btnConn.Text = "Disconnect"))
-                peer.Close()
+                peer.Client.Shutdown(SocketShutdown.Send)
                 Assert.Empty(Dialogs(Sub() WaitFor(Function() f.btnConn.Text = "Connect"), ms:=1000))
                 Assert.Equal("Connect", f.btnConn.Text)
+                Assert.Equal("", Read(peer))
             End Using
         Finally
             listener.Stop()
@@ -169,9 +170,12 @@ Public Class NetworkTests
             f.btnRemoveConn.PerformClick()
             Assert.Equal("", Read(c1))
             Assert.True(WaitFor(Function() f.cboRIp.Items.Count = 2 AndAlso Not f.cboRIp.Items.Contains(item1)))
-            ' A client that leaves is taken off the list.
-            c2.Close()
-            Assert.True(WaitFor(Function() f.cboRIp.Items.Count = 1))
+            ' A client that leaves is taken off the list, also when it resets the connection with
+            ' data unread.
+            Send("bye")
+            Assert.True(WaitFor(Function() c2.Available > 0))
+            c2.Client.Close(0)
+            Assert.Empty(Dialogs(Sub() WaitFor(Function() f.cboRIp.Items.Count = 1), ms:=1000))
             Assert.Equal("Send to all (0)", f.cboRIp.Items(0))
         End Using
         Using c3 As New TcpClient(f.cboLIP.Text, 5104)
@@ -181,6 +185,31 @@ Public Class NetworkTests
             Assert.True(WaitFor(Function() f.btnConn.Text = "Listen"))
             Assert.Equal({"Send to all (0)"}, f.cboRIp.Items.Cast(Of String))
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub TcpServerTakes32ClientsEndsThe33rdAndReusesAFreedSlot()
+        f.cboProt.SelectedIndex = 2
+        f.txtLPort.Text = "5107"
+        f.btnConn.PerformClick()
+        Dim clients As New List(Of TcpClient)
+        Try
+            For Each unused In Enumerable.Range(1, 32)
+                clients.Add(New TcpClient(f.cboLIP.Text, 5107))
+                Assert.True(WaitFor(Function() f.cboRIp.Items.Count = clients.Count + 1))
+            Next
+            Using extra As New TcpClient(f.cboLIP.Text, 5107)
+                Assert.Equal("", Read(extra))
+            End Using
+            clients(5).Close()
+            Assert.True(WaitFor(Function() f.cboRIp.Items.Count = 32))
+            clients.Add(New TcpClient(f.cboLIP.Text, 5107))
+            Assert.True(WaitFor(Function() f.cboRIp.Items.Count = 33))
+            Assert.Equal("Send to all (32)", f.cboRIp.Items(0))
+        Finally
+            f.btnConn.PerformClick()
+            clients.ForEach(Sub(c) c.Close())
+        End Try
     End Sub
 
     <Fact>
@@ -219,6 +248,12 @@ Public Class NetworkTests
             Pump(300)
             Assert.True(count >= 3)
             Assert.Equal(0, peer.Available)
+            ' An interval typed as 0 runs as the least that the box takes.
+            f.numLoopSendInterval.Text = "0"
+            Send("tick")
+            Assert.Equal("Stop", f.btnTxData.Text)
+            Assert.Equal(1D, f.numLoopSendInterval.Value)
+            f.btnTxData.PerformClick()
             f.btnConn.PerformClick()
         End Using
     End Sub

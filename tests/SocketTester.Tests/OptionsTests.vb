@@ -82,10 +82,13 @@ Public Class OptionsTests
     End Sub
 
     <Fact>
-    Public Sub NonAsciiTextIsRefusedWithCommandsOrAscii()
+    Public Sub NonAsciiTextOrCodesAbove255AreRefused()
         f.rtbSend.Text = "é"
         f.chkEnableCmd.Checked = True
         Assert.Equal({"If you want to use $ # commands, please input ASCII characters only!"}, Dialogs(Sub() f.btnTxData.PerformClick()))
+        f.rtbSend.Text = "#300"
+        Assert.Equal({"A # command takes three digits, from 000 to 255!"}, Dialogs(Sub() f.btnTxData.PerformClick()))
+        f.rtbSend.Text = "é"
         f.chkEnableCmd.Checked = False
         f.cboEncode.SelectedIndex = 0
         Assert.Equal({"You selected encoding code is ASCII, please input ASCII characters only!"}, Dialogs(Sub() f.btnTxData.PerformClick()))
