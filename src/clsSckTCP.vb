@@ -199,8 +199,7 @@ Public Class clsSckTCP
                 End If
             Catch se As SocketException
                 Select Case se.ErrorCode
-                    ' 10054 is the Winsock connection-reset code.
-                    Case 10054
+                    Case Sockets.SocketError.ConnectionReset
                         '상대방이 연결을 끊으면 발생
                         If _isServer Then
                             ServerDisconnect(stObj.idx)
