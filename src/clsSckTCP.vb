@@ -246,9 +246,7 @@ Public Class clsSckTCP
         If ar.IsCompleted Then
             Dim txSck As Socket = ar.AsyncState
             Try
-                Dim len As Long = 0
-                len = txSck.EndSend(ar)
-                RaiseEvent Sent(len)
+                RaiseEvent Sent(txSck.EndSend(ar))
             Catch se As SocketException
                 RaiseEvent SocketError(se)
             End Try
@@ -288,7 +286,6 @@ Public Class clsSckTCP
                 Next
                 If i = 31 AndAlso wkScks(i) IsNot Nothing AndAlso wkScks(i).Connected Then i = 32
                 If i <= 31 Then
-                    wkScks(i) = New Socket(AddressFamily.InterNetwork, SocketType.Stream, ProtocolType.Tcp)
                     wkScks(i) = lsSck.EndAccept(ar)
                     Dim remEP As IPEndPoint = wkScks(i).RemoteEndPoint
                     wkRemEPs(i) = remEP

@@ -222,7 +222,7 @@ Public Class frmMain
             My.Settings.RemPorts = ""
             For i As Integer = 0 To cbo.Items.Count - 1
                 My.Settings.RemHosts &= cbo.Items(i).ToString & "##"
-                My.Settings.RemPorts &= myRemPorts(i).ToString & "##"
+                My.Settings.RemPorts &= myRemPorts(i) & "##"
             Next
         End If
     End Sub
@@ -271,8 +271,6 @@ Public Class frmMain
             tsmAdapter.DropDownItems.Clear()
         End If
         For Each iface As NetworkInterface In ifaces
-            ' Interface properties.
-            Dim ifaceProperties As IPInterfaceProperties = iface.GetIPProperties
             If iface.OperationalStatus = OperationalStatus.Up AndAlso (iface.NetworkInterfaceType = NetworkInterfaceType.Ethernet Or iface.NetworkInterfaceType = NetworkInterfaceType.Wireless80211) Then
                 Console.WriteLine(iface.Description)
                 Dim item As ToolStripMenuItem = tsmAdapter.DropDownItems.Add(iface.Description)
@@ -516,7 +514,6 @@ Public Class frmMain
 
 #Region "Form"
     Private Sub frmMain_Load(sender As Object, e As EventArgs) Handles Me.Load
-        Dim myB() As Byte = BitConverter.GetBytes(300)
         ' The socket objects are created only when this host has at least one IPv4 address;
         ' otherwise cSck, sSck and uSck stay Nothing.
         If LstIpAddr(cboLIP) Then
@@ -1499,18 +1496,14 @@ Public Class frmMain
 
     Private Sub lnkLoadData_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lnkLoadData.LinkClicked
         If ofd.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            Dim fName As String = ofd.FileName
             ' File.ReadAllText detects a byte order mark and otherwise reads the file as UTF-8.
-            Dim s As String = File.ReadAllText(fName)
-            rtbSend.Text = s
+            rtbSend.Text = File.ReadAllText(ofd.FileName)
         End If
     End Sub
 
     Private Sub tsbLoad_Click(ByVal sender As Object, ByVal e As EventArgs) Handles tsbLoad.Click
         If ofd.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            Dim fName As String = ofd.FileName
-            Dim s As String = File.ReadAllText(fName)
-            rtbSend.Text = s
+            rtbSend.Text = File.ReadAllText(ofd.FileName)
         End If
     End Sub
 
