@@ -265,15 +265,15 @@ Public Class frmLab
 
         Dim s() As String
         s = e.Data.GetData(DataFormats.FileDrop)
-        Dim x() As Byte
+        Dim fileData() As Byte
         '打开文件
         Try
-            x = ReadAll(s(0))
+            fileData = ReadAll(s(0))
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Error")
             Exit Sub
         End Try
-        Dim sLen As Integer = x.Length
+        Dim sLen As Integer = fileData.Length
         ' &H1400000 is 20,971,520 bytes (20 MiB).
         If sLen < &H1400000 Then   '21M bytes
             Dim st As New StringBuilder
@@ -289,7 +289,7 @@ Public Class frmLab
                     st.Append(vbCrLf)
                 End If
                 ' x02 always gives two lowercase hex digits, for example 0x0a.
-                st.Append("0x" & x(i).ToString("x02"))
+                st.Append("0x" & fileData(i).ToString("x02"))
                 If i < sLen - 1 Then
                     st.Append(",")
                 End If
@@ -298,7 +298,7 @@ Public Class frmLab
             rtbHex.Text = st.ToString()
             st.Clear()
         Else
-            Array.Clear(x, 0, sLen)
+            Array.Clear(fileData, 0, sLen)
             MsgBox("The file is too big! I can't finish this job.", MsgBoxStyle.Critical, "Error")
         End If
     End Sub

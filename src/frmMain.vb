@@ -381,10 +381,10 @@ Public Class frmMain
             Dim tmp() As Byte = New Byte(aLen - 1) {}
 
             Dim idx As Integer = 0
-            Dim vl As Integer = 0
+            Dim byteCount As Integer = 0
             Dim bIsCmd As Boolean = False
             Dim bIsVal As Boolean = False
-            Dim m_v As Integer = 0
+            Dim codeValue As Integer = 0
 
             Do While idx < aLen
                 Dim st As String = str.Substring(idx, 1)
@@ -399,20 +399,20 @@ Public Class frmMain
                         ' Reaching the end of the text inside a code emits whatever has been
                         ' summed so far.
                         If idx >= aLen Then
-                            tmp(vl) = CByte(m_v)
-                            m_v = 0
-                            vl += 1
+                            tmp(byteCount) = CByte(codeValue)
+                            codeValue = 0
+                            byteCount += 1
                             Exit Do
                         Else
                             Dim charCode As Integer = Asc(str.Substring(idx, 1))
                             ' A character that is neither a digit nor "#" adds nothing but still
                             ' uses up its digit position, so "#1x5" gives 105.
                             If (charCode >= 48 And charCode <= 57) Then
-                                m_v += (charCode - 48) * 10 ^ (2 - i)
+                                codeValue += (charCode - 48) * 10 ^ (2 - i)
                             ElseIf (charCode = 35) Then
-                                tmp(vl) = 35
-                                vl += 1
-                                m_v = 0
+                                tmp(byteCount) = 35
+                                byteCount += 1
+                                codeValue = 0
                                 idx += 1
                                 Exit Do
                             End If
@@ -420,9 +420,9 @@ Public Class frmMain
                         If i = 2 Then
                             ' CByte raises an OverflowException for sums above 255, such as
                             ' "#300", which btnTxData_Click shows as an error.
-                            tmp(vl) = CByte(m_v)
-                            m_v = 0
-                            vl += 1
+                            tmp(byteCount) = CByte(codeValue)
+                            codeValue = 0
+                            byteCount += 1
                         End If
                         idx += 1
                         i += 1
@@ -435,31 +435,31 @@ Public Class frmMain
                     ' gives 255, while a "$4" at the end of the text gives 64.
                     Do While i <= 1
                         If idx >= aLen Then
-                            tmp(vl) = CByte(m_v)
-                            m_v = 0
-                            vl += 1
+                            tmp(byteCount) = CByte(codeValue)
+                            codeValue = 0
+                            byteCount += 1
                             Exit Do
                         Else
                             ' Lowercasing first lets "A" to "F" be read like "a" to "f";
                             ' subtracting 87 maps "a" (97) to 10.
                             Dim charCode As Integer = Asc(str.Substring(idx, 1).ToLower)
                             If (charCode >= 48 And charCode <= 57) Then
-                                m_v += (charCode - 48) * 16 ^ (1 - i)
+                                codeValue += (charCode - 48) * 16 ^ (1 - i)
                             ElseIf (charCode >= 97 And charCode <= 102) Then
-                                m_v += (charCode - 87) * 16 ^ (1 - i)
+                                codeValue += (charCode - 87) * 16 ^ (1 - i)
                             ElseIf (charCode = 36) Then
-                                tmp(vl) = 36
-                                m_v = 0
-                                vl += 1
+                                tmp(byteCount) = 36
+                                codeValue = 0
+                                byteCount += 1
                                 idx += 1
                                 Exit Do
                             End If
                         End If
 
                         If i = 1 Then
-                            tmp(vl) = CByte(m_v)
-                            m_v = 0
-                            vl += 1
+                            tmp(byteCount) = CByte(codeValue)
+                            codeValue = 0
+                            byteCount += 1
                         End If
                         idx += 1
                         i += 1
@@ -468,12 +468,12 @@ Public Class frmMain
                     ' Asc returns the ANSI code of the character; btnTxData_Click refuses
                     ' non-ASCII text while commands are on, which keeps this within 0 to 127.
                     Dim charCode As Integer = Asc(str.Substring(idx, 1))
-                    tmp(vl) = CByte(charCode)
-                    vl += 1
+                    tmp(byteCount) = CByte(charCode)
+                    byteCount += 1
                     idx += 1
                 End If
             Loop
-            ReDim Preserve tmp(vl - 1)
+            ReDim Preserve tmp(byteCount - 1)
             Return tmp
         Else
             ' The case numbers follow the item order of cboEncode: ASCII, Default, UTF-8, Unicode.
@@ -1293,31 +1293,31 @@ Public Class frmMain
     End Sub
 
     Private Sub pdMsg_PrintPage(sender As Object, e As PrintPageEventArgs) Handles pdMsg.PrintPage
-        Dim cValue As Integer = 0
+        Dim cChars As Integer = 0
         Dim cLines As Integer = 0
         ' Kept from page to page; Nothing starts a print from the whole log.
-        Static mys As String
-        If mys Is Nothing Then mys = rtbLog.Text
+        Static textToPrint As String
+        If textToPrint Is Nothing Then textToPrint = rtbLog.Text
         ' Calculate the number of characters that will fit inside the 
         ' bounds of the printed page, this is used to determine
         ' if the printing is complete.
-        e.Graphics.MeasureString(mys, Me.Font, _
+        e.Graphics.MeasureString(textToPrint, Me.Font, _
             e.MarginBounds.Size, StringFormat.GenericTypographic, _
-            cValue, cLines)
+            cChars, cLines)
 
         ' Draw as much text to the page as what was given
-        e.Graphics.DrawString(mys, Me.Font, _
+        e.Graphics.DrawString(textToPrint, Me.Font, _
             System.Drawing.Brushes.Black, _
             e.MarginBounds, StringFormat.GenericTypographic)
 
         ' Set remaining text to print for the next iteration.
-        mys = mys.Substring(cValue)
+        textToPrint = textToPrint.Substring(cChars)
 
         ' Set more pages to true if there is still text to print.
-        e.HasMorePages = (mys.Length > 0)
+        e.HasMorePages = (textToPrint.Length > 0)
 
         If e.HasMorePages = False Then
-            mys = Nothing
+            textToPrint = Nothing
         End If
 
     End Sub
