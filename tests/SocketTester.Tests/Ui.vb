@@ -3,7 +3,7 @@ Imports System.Threading
 
 ''' <summary>
 ''' Drives the program's forms from a test: opens them as the program does, pumps the message queue
-''' while socket events arrive, and answers the modal dialogs that a job opens.
+''' while socket events arrive, and answers the modal dialogs that the program opens.
 ''' </summary>
 Module Ui
     Function OpenMain() As frmMain
