@@ -132,7 +132,7 @@ Public Class clsSckTCP
             ElseIf idx = 32 Then    ' 서버 종료시 ALL Disconnect
                 For i As Integer = 0 To 31
                     If wkScks(i) IsNot Nothing AndAlso wkScks(i).Connected Then
-                        CloseConnection(wkScks(i))
+                        CloseConnection(wkScks(i), wkRemEPs(i))
                     End If
                 Next
                 lsSck.Close()   ' 리슨소켓 닫기
