@@ -86,7 +86,9 @@ Public Class NetworkTests
             f.txtLPort.Text = CType(listener.LocalEndpoint, IPEndPoint).Port.ToString
             f.btnConn.PerformClick()
             Using peer = listener.AcceptTcpClient()
-                Assert.True(WaitFor(Function() f.btnConn.Text = "Disconnect" AndAlso f.tssLblState.Text = "Connected"))
+                ' The connect handler sets its controls one by one from the socket's thread; Send is
+                ' enabled after the button text and state.
+                Assert.True(WaitFor(Function() f.btnConn.Text = "Disconnect" AndAlso f.tssLblState.Text = "Connected" AndAlso f.btnTxData.Enabled))
                 Send("hi")
                 Assert.Equal("hi", Read(peer))
                 Write(peer, "yo")
