@@ -30,19 +30,6 @@ Public Class NetworkTests
         c.GetStream.Write(Encoding.ASCII.GetBytes(s), 0, s.Length)
     End Sub
 
-    ''' <summary>
-    ''' Opens the form's UDP endpoint on port and points it at the peer.
-    ''' </summary>
-    Private Sub OpenUdp(port As String, peer As UdpClient)
-        peer.Client.ReceiveTimeout = 3000
-        f.cboProt.SelectedIndex = 0
-        f.txtLPort.Text = port
-        f.btnConn.PerformClick()
-        Assert.Equal("Close", f.btnConn.Text)
-        f.cboRIp.Text = "127.0.0.1"
-        f.txtRPort.Text = CType(peer.Client.LocalEndPoint, IPEndPoint).Port.ToString
-    End Sub
-
     Private Sub Send(s As String)
         f.rtbSend.Text = s
         f.btnTxData.PerformClick()
@@ -51,7 +38,7 @@ Public Class NetworkTests
     <Fact>
     Public Sub UdpOpensSendsReceivesAndCloses()
         Using peer As New UdpClient(New IPEndPoint(IPAddress.Loopback, 0))
-            OpenUdp("5101", peer)
+            OpenUdp(f, "5101", peer)
             Send("hello")
             Dim from As IPEndPoint = Nothing
             Assert.Equal("hello", Encoding.ASCII.GetString(peer.Receive(from)))
@@ -232,7 +219,7 @@ Public Class NetworkTests
     <Fact>
     Public Sub LoopSendRepeatsUntilStop()
         Using peer As New UdpClient(New IPEndPoint(IPAddress.Loopback, 0))
-            OpenUdp("5106", peer)
+            OpenUdp(f, "5106", peer)
             f.chkLoopSend.Checked = True
             f.numLoopSendInterval.Value = 50
             Send("tick")

@@ -19,14 +19,10 @@ Public Class OptionsTests
 
     Public Sub New()
         SocketTester.My.MySettings.Default.Reset()
-        peer.Client.ReceiveTimeout = 3000
         f = OpenMain()
         f.sfdRxData.InitialDirectory = Path.GetTempPath()
         f.ofd.InitialDirectory = Path.GetTempPath()
-        f.txtLPort.Text = "5201"
-        f.btnConn.PerformClick()
-        f.cboRIp.Text = "127.0.0.1"
-        f.txtRPort.Text = CType(peer.Client.LocalEndPoint, IPEndPoint).Port.ToString
+        OpenUdp(f, "5201", peer)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose

@@ -13,6 +13,19 @@ Module Ui
         Return f
     End Function
 
+    ''' <summary>
+    ''' Opens the form's UDP endpoint on port and points it at the peer.
+    ''' </summary>
+    Sub OpenUdp(f As frmMain, port As String, peer As Net.Sockets.UdpClient)
+        peer.Client.ReceiveTimeout = 3000
+        f.cboProt.SelectedIndex = 0
+        f.txtLPort.Text = port
+        f.btnConn.PerformClick()
+        Assert.Equal("Close", f.btnConn.Text)
+        f.cboRIp.Text = "127.0.0.1"
+        f.txtRPort.Text = CType(peer.Client.LocalEndPoint, Net.IPEndPoint).Port.ToString
+    End Sub
+
     Function WaitFor(cond As Func(Of Boolean), Optional ms As Integer = 5000) As Boolean
         Dim sw = Stopwatch.StartNew()
         Do Until cond()
